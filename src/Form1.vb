@@ -1,0 +1,129 @@
+''' <summary>
+''' Main window: loads an image, tracks a drag over picSource, and opens the selected region in a
+''' new zoomimage window.
+''' </summary>
+Public Class Form1
+
+    Private myPen As Pen = New Pen(Drawing.Color.Black, 1)
+    Private startX, startY, Wid, Hght As Integer
+    Private cropBitmap As Bitmap
+    Private var_tmp As Boolean
+
+    Public cropPen As Pen
+    Public cropPenSize As Integer = 0 'Default value
+    Public cropDashStyle As System.Drawing.Drawing2D.DashStyle = Drawing.Drawing2D.DashStyle.Solid
+    Public cropPenColor As Color = Color.Aquamarine
+
+    Private Sub picSource_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picSource.MouseDown
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            startX = e.X
+            startY = e.Y
+        End If
+    End Sub
+
+    Private Sub picSource_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picSource.MouseMove
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            ' Goes negative when dragging left or up. The outline then draws nothing and MouseUp
+            ' cannot build the bitmap.
+            Wid = e.X - startX
+            Hght = e.Y - startY
+            ' Raises Paint so the outline follows the cursor.
+            picSource.Invalidate()
+        End If
+    End Sub
+
+    Private Sub PicSource_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picSource.MouseUp
+        Try
+            Dim croprect As New Rectangle(startX, startY, Wid, Hght)
+            ' The image is scaled to the control's size so that croprect, taken in control
+            ' coordinates, matches pixels of this copy.
+            Dim tmpbmp As New Bitmap(picSource.Image, picSource.Width, picSource.Height)
+            ' Bitmap rejects a zero or negative size, so a click without a drag, or a drag up or
+            ' left, throws here and lands in the Catch below.
+            cropBitmap = New Bitmap(Wid, Hght)
+            Dim g2 As Graphics = picSource.CreateGraphics()
+            cropPen = New Pen(cropPenColor, cropPenSize)
+            cropPen.DashStyle = cropDashStyle
+            Dim g As Graphics = Graphics.FromImage(cropBitmap)
+            g.DrawEllipse(cropPen, startX, startY, Wid, Hght)
+            ' Copies only croprect from the scaled copy into the top-left corner of cropBitmap.
+            g.DrawImage(tmpbmp, 0, 0, croprect, GraphicsUnit.Pixel)
+            Dim tmpfrm As New zoomimage
+            tmpfrm.picb.Image = cropBitmap
+            tmpfrm.picb.Height = cropBitmap.Height
+            tmpfrm.picb.Width = cropBitmap.Width
+            tmpfrm.Height = cropBitmap.Height
+            tmpfrm.Width = cropBitmap.Width
+            picDest.Image = cropBitmap
+            tmpfrm.picb.Image = cropBitmap
+            tmpfrm.Show()
+            g.Dispose()
+            picSource.Invalidate()
+        Catch ex As Exception
+            MessageBox.Show("Please load the image before making a selection.If you have already loaded the imge,please select a region.", "ERROR !!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub picSource_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picSource.Paint
+        ' radEllipse starts hidden, so the rectangle is drawn unless it is shown.
+        If radEllipse.Checked = True Then
+            e.Graphics.DrawEllipse(myPen, startX, startY, Wid, Hght)
+        Else
+            e.Graphics.DrawRectangle(myPen, startX, startY, Wid, Hght)
+        End If
+    End Sub
+
+
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        var_tmp = False
+    End Sub
+
+
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+
+            With OpenFileDialog1
+                .Filter = "Image files (*.jpg)|*.jpg|*.bmp|*.bmp"
+                ' The dialog result is not checked. On Cancel, FileName keeps its previous value,
+                ' so FromFile either reloads the last file or throws into the Catch.
+                OpenFileDialog1.ShowDialog()
+                picSource.Image = Image.FromFile(OpenFileDialog1.FileName)
+                ' Sizing the control to the image keeps the scale in MouseUp at 1:1.
+                picSource.Height = picSource.Image.Height
+                picSource.Width = picSource.Image.Width
+                Me.Height = picSource.Image.Height
+                Me.Width = picSource.Image.Width
+                picSource.Image = picSource.Image
+                picSource.Cursor = Cursors.Cross
+            End With
+        Catch ex As Exception
+            MessageBox.Show("ERROR HAS OCCURED.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        picDest.Image.Save("c:\test.bmp")
+    End Sub
+
+    Private Sub HScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+
+    End Sub
+
+    Private Sub VScrollBar1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        System.Diagnostics.Process.Start("http://www.cropper-vendor.example")
+    End Sub
+
+    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        System.Diagnostics.Process.Start("http://www.cropper-vendor.example/index.php?option=com_content&view=article&id=48&Itemid=54")
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim tmp As New AboutBox1
+        tmp.Show()
+    End Sub
+End Class
