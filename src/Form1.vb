@@ -6,6 +6,7 @@ Public Class Form1
 
     Private myPen As Pen = New Pen(Drawing.Color.Black, 1)
     Private startX, startY, Wid, Hght As Integer
+    Private anchorX, anchorY As Integer
     Private cropBitmap As Bitmap
     Private var_tmp As Boolean
 
@@ -18,15 +19,21 @@ Public Class Form1
         If e.Button = Windows.Forms.MouseButtons.Left Then
             startX = e.X
             startY = e.Y
+            ' The point where the drag began; a new drag starts with no size.
+            anchorX = e.X
+            anchorY = e.Y
+            Wid = 0
+            Hght = 0
         End If
     End Sub
 
     Private Sub picSource_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picSource.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            ' Goes negative when dragging left or up. The outline then draws nothing and MouseUp
-            ' cannot build the bitmap.
-            Wid = e.X - startX
-            Hght = e.Y - startY
+            ' The selection spans the anchor and the cursor, whichever way the drag goes.
+            startX = Math.Min(e.X, anchorX)
+            startY = Math.Min(e.Y, anchorY)
+            Wid = Math.Abs(e.X - anchorX)
+            Hght = Math.Abs(e.Y - anchorY)
             ' Raises Paint so the outline follows the cursor.
             picSource.Invalidate()
         End If
@@ -38,8 +45,8 @@ Public Class Form1
             ' The image is scaled to the control's size so that croprect, taken in control
             ' coordinates, matches pixels of this copy.
             Dim tmpbmp As New Bitmap(picSource.Image, picSource.Width, picSource.Height)
-            ' Bitmap rejects a zero or negative size, so a click without a drag, or a drag up or
-            ' left, throws here and lands in the Catch below.
+            ' Bitmap rejects a zero size, so a click without a drag throws here and lands in the
+            ' Catch below.
             cropBitmap = New Bitmap(Wid, Hght)
             Dim g2 As Graphics = picSource.CreateGraphics()
             cropPen = New Pen(cropPenColor, cropPenSize)
@@ -85,10 +92,11 @@ Public Class Form1
 
             With OpenFileDialog1
                 .Filter = "Image files (*.jpg)|*.jpg|*.bmp|*.bmp"
-                ' The dialog result is not checked. On Cancel, FileName keeps its previous value,
-                ' so FromFile either reloads the last file or throws into the Catch.
-                OpenFileDialog1.ShowDialog()
-                picSource.Image = Image.FromFile(OpenFileDialog1.FileName)
+                ' Cancel leaves the picture as it is.
+                If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+                ' A 32bpp copy: Mono's libgdiplus paints nothing when a 24bpp picture fills the
+                ' double-buffered picSource.
+                picSource.Image = New Bitmap(Image.FromFile(OpenFileDialog1.FileName))
                 ' Sizing the control to the image keeps the scale in MouseUp at 1:1.
                 picSource.Height = picSource.Image.Height
                 picSource.Width = picSource.Image.Width
