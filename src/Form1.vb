@@ -16,14 +16,15 @@ Public Class Form1
     Public cropPenColor As Color = Color.Aquamarine
 
     Private Sub picSource_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picSource.MouseDown
+        ' Any press starts with no size, so a release without a left drag crops nothing.
+        Wid = 0
+        Hght = 0
         If e.Button = Windows.Forms.MouseButtons.Left Then
             startX = e.X
             startY = e.Y
-            ' The point where the drag began; a new drag starts with no size.
+            ' The point where the drag began.
             anchorX = e.X
             anchorY = e.Y
-            Wid = 0
-            Hght = 0
         End If
     End Sub
 
@@ -65,6 +66,8 @@ Public Class Form1
             tmpfrm.picb.Image = cropBitmap
             tmpfrm.Show()
             g.Dispose()
+            g2.Dispose()
+            tmpbmp.Dispose()
             picSource.Invalidate()
         Catch ex As Exception
             MessageBox.Show("Please load the image before making a selection.If you have already loaded the imge,please select a region.", "ERROR !!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -91,9 +91,12 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub ReleasingAfterAnyDragCropsTheSameRegionAndABareClickCropsNothing()
+    Public Sub ReleasingAfterAnyDragCropsTheSameRegionAndABareClickOfAnyButtonCropsNothing()
         Load(picture)
         Dim messages As List(Of String) = Nothing
+        AssertCrop(Drag(40, 30, 10, 5, messages))
+        Assert.Null(Drag(20, 20, 20, 20, messages, MouseButtons.Right))
+        Assert.Equal({SelectionMessage}, messages)
         AssertCrop(Drag(40, 30, 10, 5, messages))
         Assert.Null(Drag(20, 20, 20, 20, messages))
         Assert.Equal({SelectionMessage}, messages)
@@ -150,21 +153,21 @@ Public Class Form1Tests
     End Function
 
     ''' <summary>
-    ''' A left-button drag over picSource, released at its end; returns the new crop window, if
+    ''' A drag with button (the left one unless given) over picSource, released at its end; returns the new crop window, if
     ''' any, and the titles of the messages it showed.
     ''' </summary>
-    Private Function Drag(fromX As Integer, fromY As Integer, toX As Integer, toY As Integer, ByRef messages As List(Of String)) As DrariNex.zoomimage
+    Private Function Drag(fromX As Integer, fromY As Integer, toX As Integer, toY As Integer, ByRef messages As List(Of String), Optional button As MouseButtons = MouseButtons.Left) As DrariNex.zoomimage
         Dim before = Application.OpenForms.OfType(Of DrariNex.zoomimage)().ToList()
         messages = Answering(Sub()
-                                 Mouse("OnMouseDown", fromX, fromY)
-                                 If toX <> fromX OrElse toY <> fromY Then Mouse("OnMouseMove", toX, toY)
-                                 Mouse("OnMouseUp", toX, toY)
+                                 Mouse("OnMouseDown", fromX, fromY, button)
+                                 If toX <> fromX OrElse toY <> fromY Then Mouse("OnMouseMove", toX, toY, button)
+                                 Mouse("OnMouseUp", toX, toY, button)
                              End Sub)
         Return Application.OpenForms.OfType(Of DrariNex.zoomimage)().Except(before).SingleOrDefault()
     End Function
 
-    Private Sub Mouse(name As String, x As Integer, y As Integer)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.picSource, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    Private Sub Mouse(name As String, x As Integer, y As Integer, Optional button As MouseButtons = MouseButtons.Left)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.picSource, {New MouseEventArgs(button, 1, x, y, 0)})
     End Sub
 
     ''' <summary>The crop window shows the 30 x 25 pixels of the picture at (10, 5).</summary>
