@@ -45,7 +45,7 @@ Public Class Form1
             Dim croprect As New Rectangle(startX, startY, Wid, Hght)
             ' The image is scaled to the control's size so that croprect, taken in control
             ' coordinates, matches pixels of this copy.
-            Dim tmpbmp As New Bitmap(picSource.Image, picSource.Width, picSource.Height)
+            Dim scaledImage As New Bitmap(picSource.Image, picSource.Width, picSource.Height)
             ' Bitmap rejects a zero size, so a click without a drag throws here and lands in the
             ' Catch below.
             cropBitmap = New Bitmap(Wid, Hght)
@@ -55,19 +55,19 @@ Public Class Form1
             Dim g As Graphics = Graphics.FromImage(cropBitmap)
             g.DrawEllipse(cropPen, startX, startY, Wid, Hght)
             ' Copies only croprect from the scaled copy into the top-left corner of cropBitmap.
-            g.DrawImage(tmpbmp, 0, 0, croprect, GraphicsUnit.Pixel)
-            Dim tmpfrm As New zoomimage
-            tmpfrm.picb.Image = cropBitmap
-            tmpfrm.picb.Height = cropBitmap.Height
-            tmpfrm.picb.Width = cropBitmap.Width
-            tmpfrm.Height = cropBitmap.Height
-            tmpfrm.Width = cropBitmap.Width
+            g.DrawImage(scaledImage, 0, 0, croprect, GraphicsUnit.Pixel)
+            Dim zoomWindow As New zoomimage
+            zoomWindow.picb.Image = cropBitmap
+            zoomWindow.picb.Height = cropBitmap.Height
+            zoomWindow.picb.Width = cropBitmap.Width
+            zoomWindow.Height = cropBitmap.Height
+            zoomWindow.Width = cropBitmap.Width
             picDest.Image = cropBitmap
-            tmpfrm.picb.Image = cropBitmap
-            tmpfrm.Show()
+            zoomWindow.picb.Image = cropBitmap
+            zoomWindow.Show()
             g.Dispose()
             g2.Dispose()
-            tmpbmp.Dispose()
+            scaledImage.Dispose()
             picSource.Invalidate()
         Catch ex As Exception
             MessageBox.Show("Please load the image before making a selection.If you have already loaded the imge,please select a region.", "ERROR !!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -134,7 +134,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim tmp As New AboutBox1
-        tmp.Show()
+        Dim aboutWindow As New AboutBox1
+        aboutWindow.Show()
     End Sub
 End Class
