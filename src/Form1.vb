@@ -8,7 +8,6 @@ Public Class Form1
     Private startX, startY, Wid, Hght As Integer
     Private anchorX, anchorY As Integer
     Private cropBitmap As Bitmap
-    Private var_tmp As Boolean
 
     Public cropPen As Pen
     Public cropPenSize As Integer = 0 'Default value
@@ -49,7 +48,6 @@ Public Class Form1
             ' Bitmap rejects a zero size, so a click without a drag throws here and lands in the
             ' Catch below.
             cropBitmap = New Bitmap(Wid, Hght)
-            Dim g2 As Graphics = picSource.CreateGraphics()
             cropPen = New Pen(cropPenColor, cropPenSize)
             cropPen.DashStyle = cropDashStyle
             Dim g As Graphics = Graphics.FromImage(cropBitmap)
@@ -63,10 +61,8 @@ Public Class Form1
             zoomWindow.Height = cropBitmap.Height
             zoomWindow.Width = cropBitmap.Width
             picDest.Image = cropBitmap
-            zoomWindow.picb.Image = cropBitmap
             zoomWindow.Show()
             g.Dispose()
-            g2.Dispose()
             scaledImage.Dispose()
             picSource.Invalidate()
         Catch ex As Exception
@@ -85,11 +81,6 @@ Public Class Form1
 
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        var_tmp = False
-    End Sub
-
-
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
 
@@ -105,7 +96,6 @@ Public Class Form1
                 picSource.Width = picSource.Image.Width
                 Me.Height = picSource.Image.Height
                 Me.Width = picSource.Image.Width
-                picSource.Image = picSource.Image
                 picSource.Cursor = Cursors.Cross
             End With
         Catch ex As Exception
